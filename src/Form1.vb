@@ -132,8 +132,8 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' fires when form loads
         On Error Resume Next
-        Dim splash As frmOpensplash
-        splash = New frmOpensplash
+        Dim splash As frmSplash
+        splash = New frmSplash
         ' Refresh paints the splash now, because GetWeatherData blocks this thread until the
         ' service answers.
         splash.Show()
