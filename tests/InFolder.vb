@@ -19,6 +19,11 @@ Public MustInherit Class InFolder
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>What the web stand-in serves for a URL's host and path, from its sample folder.</summary>
+    Protected Shared Function Served(ByVal host As String, ByVal file As String) As Byte()
+        Return IO.File.ReadAllBytes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "WebStandIn", "sample", host, file))
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each open As Form In New Collections.ArrayList(Application.OpenForms)
             open.Dispose()
