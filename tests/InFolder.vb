@@ -7,7 +7,7 @@ Public MustInherit Class InFolder
     Implements IDisposable
 
     Private ReadOnly home As String = Environment.CurrentDirectory
-    Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
 
     Protected Sub New()
         Directory.CreateDirectory(folder)

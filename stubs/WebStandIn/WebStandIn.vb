@@ -36,8 +36,9 @@ Module WebStandIn
         Dim length As Integer = 0
         Dim header As String = ReadLine(stream)
         Do While header <> ""
-            Dim name As String = header.Substring(0, header.IndexOf(":"c)).ToLowerInvariant()
-            If name = "content-length" Then length = CInt(header.Substring(header.IndexOf(":"c) + 1))
+            Dim colon As Integer = header.IndexOf(":"c)
+            Dim name As String = header.Substring(0, colon).ToLowerInvariant()
+            If name = "content-length" Then length = CInt(header.Substring(colon + 1))
             If name = "expect" Then Send(stream, Encoding.ASCII.GetBytes("HTTP/1.1 100 Continue" & vbCrLf & vbCrLf))
             header = ReadLine(stream)
         Loop
