@@ -29,7 +29,7 @@ Public Class Form1
             If Not (MyImage Is Nothing) Then MyImage.Dispose()
 
             ' Make a new Bitmap.
-            MyImage = New System.Drawing.Bitmap(fileToDisplay)
+            MyImage = New System.Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(fileToDisplay)))
 
             ' Show the bitmap in a PictureBox.
             PictureBox1.Image = MyImage
@@ -44,7 +44,7 @@ Public Class Form1
         On Error Resume Next
         If System.IO.File.Exists(filetodisplay) Then
             If Not (MyImage3 Is Nothing) Then MyImage3.Dispose()
-            MyImage3 = New System.Drawing.Bitmap(filetodisplay)
+            MyImage3 = New System.Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(filetodisplay)))
             PictureBox3.Image = MyImage3
         Else
         End If
@@ -54,7 +54,7 @@ Public Class Form1
         On Error Resume Next
         If System.IO.File.Exists(filetodisplay) Then
             If Not (MyImage4 Is Nothing) Then MyImage4.Dispose()
-            MyImage4 = New System.Drawing.Bitmap(filetodisplay)
+            MyImage4 = New System.Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(filetodisplay)))
             PictureBox4.Image = MyImage4
         Else
         End If
@@ -120,11 +120,11 @@ Public Class Form1
         ' The label block is matched as one exact string, including line feeds and markup.
         n7 = InStr(n6 + 1, xstring, sString, CompareMethod.Text)
 
-        n8 = InStr(n7 - 1, xstring, "<br>", CompareMethod.Text)
-        preclose = FormatCurrency(Mid(xstring, n7 + Len(sString), n8 - n7), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+        n8 = InStr(n7 + Len(sString), xstring, "<br>", CompareMethod.Text)
+        preclose = FormatCurrency(Mid(xstring, n7 + Len(sString), n8 - (n7 + Len(sString))), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         n9 = InStr(n8 + 1, xstring, "<br>", CompareMethod.Text)
         n10 = InStr(n9 + 1, xstring, "<br>", CompareMethod.Text)
-        volume = Mid(xstring, n9 + Len("<br>"), n10)
+        volume = Mid(xstring, n9 + Len("<br>"), n10 - (n9 + Len("<br>")))
 
     End Sub
 

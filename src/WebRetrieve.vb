@@ -110,6 +110,7 @@ Friend Class WebRetrieve
         System.Net.HttpWebRequest)
     Dim resp As System.Net.HttpWebResponse = _
         CType(req.GetResponse(), System.Net.HttpWebResponse)
+    If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     ' An upper bound of 100000 gives 100001 bytes; any response longer than that is cut off at the
     ' buffer size.
@@ -172,6 +173,7 @@ Friend Class WebRetrieve
     Const sImagePath As String = "dow.jpg"
     Dim req As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(myURL), System.Net.HttpWebRequest)
     Dim resp As System.Net.HttpWebResponse = CType(req.GetResponse(), System.Net.HttpWebResponse)
+    If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     Dim bBuffer(100000) As Byte
     Dim iFileLength As Integer = bBuffer.Length
@@ -217,6 +219,7 @@ Friend Class WebRetrieve
         System.Net.HttpWebRequest)
     Dim resp As System.Net.HttpWebResponse = _
         CType(req.GetResponse(), System.Net.HttpWebResponse)
+    If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     Dim bBuffer(100000) As Byte
     Dim iFileLength As Integer = bBuffer.Length
@@ -255,13 +258,14 @@ Friend Class WebRetrieve
   ''' </summary>
   Public Shared Sub GetStockDataSource(ByVal ticker As String)
     On Error Resume Next
-    Dim myURL As String = "http://stocks.tradingcharts.com/stocks/quotes/czn"
+    Dim myURL As String = "http://stocks.tradingcharts.com/stocks/quotes/" & ticker
     Const sImagePath As String = "stock.txt"
     Dim req As System.Net.HttpWebRequest = _
         CType(System.Net.WebRequest.Create(myURL),  _
         System.Net.HttpWebRequest)
     Dim resp As System.Net.HttpWebResponse = _
         CType(req.GetResponse(), System.Net.HttpWebResponse)
+    If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     ' The buffer holds 900001 bytes; anything beyond that is cut off.
     Dim bBuffer(900000) As Byte

@@ -28,11 +28,19 @@ Public Class WeatherTests
     End Sub
 
     <Theory>
-    <InlineData("True", "us_ne_9regradar_medium_usen.jpg")>
-    <InlineData("False", "na_unitedstates_ne_outlookf_en_US_440_mdy_y.jpg")>
-    Public Sub UpdateFetchesTheConfiguredMapAndBothCharts(ByVal radar As String, ByVal map As String)
+    <InlineData("True", "us_ne_9regradar_medium_usen.jpg", False)>
+    <InlineData("False", "na_unitedstates_ne_outlookf_en_US_440_mdy_y.jpg", False)>
+    <InlineData("True", "us_ne_9regradar_medium_usen.jpg", True)>
+    Public Sub UpdateFetchesTheConfiguredMapAndBothCharts(ByVal radar As String, ByVal map As String, ByVal againOffline As Boolean)
         Dim main = Loaded("55107", "Northeast U.S.", radar, (Not CBool(radar)).ToString())
         main.MenuItem2.PerformClick()
+        If againOffline Then
+            ' With no network a second Update keeps the map and charts it fetched before.
+            Dim proxy = Net.WebRequest.DefaultWebProxy
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+            main.MenuItem2.PerformClick()
+            Net.WebRequest.DefaultWebProxy = proxy
+        End If
         Dim expected = {Served("weather.yahoo.com", "images/" & map),
                       Served("bigcharts.marketwatch.com", "charts/gqplus/fpDJIA.gqplus"),
                       Served("bigcharts.marketwatch.com", "charts/gqplus/fpNASDAQ.gqplus")}
@@ -48,6 +56,9 @@ Public Class WeatherTests
 
     <Fact>
     Public Sub TheQuotePageIsSavedByteForByte()
+        ' The stand-in has no page for xyz, so nothing is saved for it.
+        pInformed_.WebRetrieve.GetStockDataSource("xyz")
+        Assert.False(File.Exists("stock.txt"))
         pInformed_.WebRetrieve.GetStockDataSource("czn")
         Assert.Equal(Served("stocks.tradingcharts.com", "stocks/quotes/czn"), File.ReadAllBytes("stock.txt"))
     End Sub
