@@ -13,97 +13,96 @@ Friend Class WebRetrieve
     ' Any failure, such as a missing config file or no network, skips to the next statement, so no
     ' error reaches the caller.
     On Error Resume Next
-    Dim fiveminutes As String
+    Dim forecast As String
     Dim sr As New IO.StreamReader("config.ini")
     Dim firstline As String
-    Dim mystr As String
+    Dim myURL As String
     Dim region As String
-    Dim daily As String
+    Dim radar As String
     firstline = sr.ReadLine
     region = sr.ReadLine
-    daily = sr.ReadLine
-    fiveminutes = sr.ReadLine
+    radar = sr.ReadLine
+    forecast = sr.ReadLine
     sr.Close()
-    ' The region text must equal one of these labels; any other value leaves mystr unset.
+    ' The region text must equal one of these labels; any other value leaves myURL unset.
     Select Case region
       Case "U.S."
-        ' daily is text converted to Boolean, so it must read True or False or a number. True
+        ' radar is text converted to Boolean, so it must read True or False or a number. True
         ' selects the radar image and False the outlook map. U.S., Alaska and Hawaii use one image
         ' for both.
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_radar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_radar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/us_radar_medium_usen.jpg"
+          myURL = "http://weather.yahoo.com/images/us_radar_medium_usen.jpg"
         End If
       Case "Northeast U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_ne_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_ne_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_ne_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_ne_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "East Central U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_ec_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_ec_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_ec_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_ec_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "Southeast U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_se_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_se_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_se_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_se_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "South Central U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_sc_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_sc_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_sc_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_sc_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "Central U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_cn_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_cn_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_cn_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_cn_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "Southwest U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_sw_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_sw_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_sw_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_sw_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "West Central U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_wc_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_wc_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_wc_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_wc_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "Northwest U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_nw_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_nw_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_nw_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_nw_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "North Central U.S."
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_nc_9regradar_medium_usen.jpg"
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_nc_9regradar_medium_usen.jpg"
         Else
-          mystr = "http://weather.yahoo.com/images/na_unitedstates_nc_outlookf_en_US_440_mdy_y.jpg"
+          myURL = "http://weather.yahoo.com/images/na_unitedstates_nc_outlookf_en_US_440_mdy_y.jpg"
         End If
       Case "Alaska"
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_alaska_radar_medium_usen.jpg" 'alaska radar
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_alaska_radar_medium_usen.jpg" 'alaska radar
         Else
-          mystr = "http://weather.yahoo.com/images/us_alaska_radar_medium_usen.jpg"
+          myURL = "http://weather.yahoo.com/images/us_alaska_radar_medium_usen.jpg"
         End If
       Case "Hawaii"
-        If daily Then
-          mystr = "http://weather.yahoo.com/images/us_hawaii_radar_medium_usen.jpg" 'hawaii radar
+        If radar Then
+          myURL = "http://weather.yahoo.com/images/us_hawaii_radar_medium_usen.jpg" 'hawaii radar
         Else
-          mystr = "http://weather.yahoo.com/images/us_hawaii_radar_medium_usen.jpg" 'Hawaii radar
+          myURL = "http://weather.yahoo.com/images/us_hawaii_radar_medium_usen.jpg" 'Hawaii radar
         End If
     End Select
 
-    Dim myURL As String = mystr
     Const sImagePath As String = "weather.jpg"
     Dim req As System.Net.HttpWebRequest = _
         CType(System.Net.WebRequest.Create(myURL),  _
@@ -118,9 +117,9 @@ Friend Class WebRetrieve
     Dim iBytesRead As Integer
 
 
-    Dim iFileLength As Integer
-    Dim objBinaryReader As IO.FileStream
-    iFileLength = bBuffer.Length
+    Dim iSpaceLeft As Integer
+    Dim objFileWriter As IO.FileStream
+    iSpaceLeft = bBuffer.Length
     Dim download As New frmSplash
     download.Show()
     download.Refresh()
@@ -131,33 +130,33 @@ Friend Class WebRetrieve
     If IO.File.Exists(sImagePath) Then IO.File.Delete(sImagePath)
     iBytesRead = 0
     download.ProgressBar1.Value = 0
-    Do While iFileLength > 0
+    Do While iSpaceLeft > 0
 
       ' Each read appends at offset iBytesRead and asks for no more than the space left, so chunks
       ' land back to back.
-      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iFileLength)
+      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iSpaceLeft)
 
       ' Zero bytes means the server has finished sending.
       If bytesread = 0 Then Exit Do
 
       iBytesRead = iBytesRead + bytesread
-      iFileLength = iFileLength - bytesread
+      iSpaceLeft = iSpaceLeft - bytesread
 
       ' Lets the splash window repaint between blocking reads.
       Application.DoEvents()
 
-      download.ProgressBar1.Value = iFileLength
+      download.ProgressBar1.Value = iSpaceLeft
 
     Loop
 
-    objBinaryReader = New FileStream _
+    objFileWriter = New FileStream _
     (sImagePath, FileMode.OpenOrCreate, FileAccess.Write)
     ' Only the bytes actually received are written, not the whole buffer.
-    objBinaryReader.Write(bBuffer, 0, iBytesRead)
+    objFileWriter.Write(bBuffer, 0, iBytesRead)
     download.Close()
     s.Close()
 
-    objBinaryReader.Close()
+    objFileWriter.Close()
     resp.Close()
 
   End Sub
@@ -176,7 +175,7 @@ Friend Class WebRetrieve
     If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     Dim bBuffer(100000) As Byte
-    Dim iFileLength As Integer = bBuffer.Length
+    Dim iSpaceLeft As Integer = bBuffer.Length
     Dim iBytesRead As Integer
     Dim download As New frmSplash
     download.Show()
@@ -185,20 +184,20 @@ Friend Class WebRetrieve
     If IO.File.Exists(sImagePath) Then IO.File.Delete(sImagePath)
     iBytesRead = 0
     download.ProgressBar1.Value = 0
-    Do While iFileLength > 0
-      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iFileLength)
+    Do While iSpaceLeft > 0
+      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iSpaceLeft)
       If bytesread = 0 Then Exit Do
       Application.DoEvents()
       iBytesRead = iBytesRead + bytesread
-      iFileLength = iFileLength - bytesread
-      download.ProgressBar1.Value = iFileLength
+      iSpaceLeft = iSpaceLeft - bytesread
+      download.ProgressBar1.Value = iSpaceLeft
     Loop
-    Dim objBinaryReader As IO.FileStream = New FileStream _
+    Dim objFileWriter As IO.FileStream = New FileStream _
       (sImagePath, FileMode.OpenOrCreate, FileAccess.Write)
-    objBinaryReader.Write(bBuffer, 0, iBytesRead)
+    objFileWriter.Write(bBuffer, 0, iBytesRead)
     download.Close()
     s.Close()
-    objBinaryReader.Close()
+    objFileWriter.Close()
     resp.Close()
   End Sub
 
@@ -222,7 +221,7 @@ Friend Class WebRetrieve
     If resp Is Nothing Then Exit Sub
     Dim s As IO.Stream = resp.GetResponseStream()
     Dim bBuffer(100000) As Byte
-    Dim iFileLength As Integer = bBuffer.Length
+    Dim iSpaceLeft As Integer = bBuffer.Length
     Dim iBytesRead As Integer
 
     Dim download As New frmSplash
@@ -232,22 +231,22 @@ Friend Class WebRetrieve
     If IO.File.Exists(sImagePath) Then IO.File.Delete(sImagePath)
     iBytesRead = 0
     download.ProgressBar1.Value = 0
-    Do While iFileLength > 0
-      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iFileLength)
+    Do While iSpaceLeft > 0
+      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iSpaceLeft)
       If bytesread = 0 Then Exit Do
       iBytesRead = iBytesRead + bytesread
-      iFileLength = iFileLength - bytesread
+      iSpaceLeft = iSpaceLeft - bytesread
       Application.DoEvents()
-      download.ProgressBar1.Value = iFileLength
+      download.ProgressBar1.Value = iSpaceLeft
     Loop
 
-    Dim objBinaryReader As FileStream _
+    Dim objFileWriter As FileStream _
     = New FileStream(sImagePath, FileMode.OpenOrCreate, FileAccess.Write)
-    objBinaryReader.Write(bBuffer, 0, iBytesRead)
+    objFileWriter.Write(bBuffer, 0, iBytesRead)
     download.Close()
     s.Close()
 
-    objBinaryReader.Close()
+    objFileWriter.Close()
     resp.Close()
 
   End Sub
@@ -259,7 +258,7 @@ Friend Class WebRetrieve
   Public Shared Sub GetStockDataSource(ByVal ticker As String)
     On Error Resume Next
     Dim myURL As String = "http://stocks.tradingcharts.com/stocks/quotes/" & ticker
-    Const sImagePath As String = "stock.txt"
+    Const sFilePath As String = "stock.txt"
     Dim req As System.Net.HttpWebRequest = _
         CType(System.Net.WebRequest.Create(myURL),  _
         System.Net.HttpWebRequest)
@@ -269,29 +268,29 @@ Friend Class WebRetrieve
     Dim s As IO.Stream = resp.GetResponseStream()
     ' The buffer holds 900001 bytes; anything beyond that is cut off.
     Dim bBuffer(900000) As Byte
-    Dim iFileLength As Integer = bBuffer.Length
+    Dim iSpaceLeft As Integer = bBuffer.Length
     Dim iBytesRead As Integer
     Dim download As New frmSplash
     download.Show()
     download.Refresh()
     download.ProgressBar1.Maximum = bBuffer.Length
-    If IO.File.Exists(sImagePath) Then IO.File.Delete(sImagePath)
+    If IO.File.Exists(sFilePath) Then IO.File.Delete(sFilePath)
     iBytesRead = 0
     download.ProgressBar1.Value = 0
-    Do While iFileLength > 0
-      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iFileLength)
+    Do While iSpaceLeft > 0
+      Dim bytesread As Integer = s.Read(bBuffer, iBytesRead, iSpaceLeft)
       If bytesread = 0 Then Exit Do
       iBytesRead = iBytesRead + bytesread
-      iFileLength = iFileLength - bytesread
-      download.ProgressBar1.Value = iFileLength
+      iSpaceLeft = iSpaceLeft - bytesread
+      download.ProgressBar1.Value = iSpaceLeft
     Loop
-    Dim objBinaryReader As FileStream _
-    = New FileStream(sImagePath, FileMode.OpenOrCreate, FileAccess.Write)
+    Dim objFileWriter As FileStream _
+    = New FileStream(sFilePath, FileMode.OpenOrCreate, FileAccess.Write)
 
-    objBinaryReader.Write(bBuffer, 0, iBytesRead)
+    objFileWriter.Write(bBuffer, 0, iBytesRead)
     download.Close()
     s.Close()
-    objBinaryReader.Close()
+    objFileWriter.Close()
     resp.Close()
   End Sub
 End Class
