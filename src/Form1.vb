@@ -78,7 +78,7 @@ Public Class Form1
         bar = proxyObj.GetWeather(zipcode).Barometer
         direct = proxyObj.GetWeather(zipcode).BarometerDirection
         ' Humidity comes back as a fraction and is scaled to a whole percent, e.g. 0.65 gives 65.
-        hum = CInt(CStr(proxyObj.GetWeather(zipcode).Humidity * CInt(100)))
+        hum = CInt(CStr(proxyObj.GetWeather(zipcode).Humidity * 100))
         last = proxyObj.GetWeather(zipcode).LastUpdated
         Label1.Text = UCase(temp & " F")
         Label2.Text = UCase(cond)

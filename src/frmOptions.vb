@@ -29,7 +29,7 @@ Public Class frmOptions
         If IO.File.Exists("config.ini") Then
             Dim Reader As New IO.StreamReader("config.ini")
             ' Leading zeros are dropped here and restored by Format below; "02134" reads as 2134.
-            intZipCode = CInt((Reader.ReadLine))
+            intZipCode = CInt(Reader.ReadLine)
             strMap = Reader.ReadLine
             strRadar = Reader.ReadLine
             strForecast = Reader.ReadLine
@@ -51,7 +51,7 @@ Public Class frmOptions
             writer.WriteLine(radioRadar.Checked)
             writer.WriteLine(radioForecast.Checked)
             writer.Close()
-            txtZipCode.Text = CStr(55107)
+            txtZipCode.Text = "55107"
         End If
     End Sub
     Private Sub txtZipCode_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtZipCode.GotFocus
